@@ -28,8 +28,8 @@ Public Class Form1
     '指定されたウィンドウの表示状態を設定。
 
     Public Declare Auto Function _
-    FindWindow Lib "USER32.DLL" (ByVal lpClassName As String,
-    ByVal lpWindowName As String) As IntPtr
+    FindWindow Lib "USER32.DLL" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpClassName As String,
+    <MarshalAs(UnmanagedType.LPTStr)> ByVal lpWindowName As String) As IntPtr
     '指定されたクラス名・ウィンドウ名のウィンドウを検索。
 
     Public Declare Auto Function _
