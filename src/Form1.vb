@@ -75,6 +75,7 @@ Public Class Form1
             key.Close()
 
             '終了処理
+            NotifyIcon1.Dispose()
             Me.Dispose()
             Application.Exit()
 
@@ -92,6 +93,7 @@ Public Class Form1
             preg.Close()
 
             '終了処理
+            NotifyIcon1.Dispose()
             Me.Dispose()
             Application.Exit()
 
@@ -281,6 +283,7 @@ Public Class Form1
 
         '再起動
         '初期化
+        NotifyIcon1.Dispose()
         Application.Restart()
 
     End Sub
