@@ -29,14 +29,14 @@ run() (
     esac
 )
 
-command= target= redirected= status=0
+command= target= redirected=
 for ((i = 0; i < ${#line}; i++)); do
     c=${line:i:1}
     if [ "$c" = ^ ]; then
         ((i++))
         c=${line:i:1}
     elif [ "$c" = '&' ]; then
-        run; status=$?
+        run
         command= target= redirected=
         continue
     elif [ "$c" = '>' ]; then
@@ -45,5 +45,4 @@ for ((i = 0; i < ${#line}; i++)); do
     fi
     if [ -n "$redirected" ]; then target+=$c; else command+=$c; fi
 done
-run; status=$?
-exit $status
+run
