@@ -8,7 +8,7 @@ Public Class Form1Tests
     Const Personalize As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Themes\Personalize"
     Const Run As String = "Software\Microsoft\Windows\CurrentVersion\Run"
 
-    ' Form1's ProductName: under the test runner, which has no entry assembly, Mono
+    ' Form1's Application.ProductName: under the test runner, which has no entry assembly, Mono
     ' takes it from the calling assembly.
     Shared ReadOnly ProductName As String = GetType(Form1).Assembly.GetCustomAttribute(Of AssemblyProductAttribute)().Product
 
