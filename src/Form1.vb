@@ -246,6 +246,7 @@ Public Class Form1
             ' A non-string value under this name makes DirectCast throw.
             s = DirectCast(reg.GetValue( _
                 Application.ProductName), String)
+            reg.Close()
         End If
 
         '値があるか調べる
@@ -341,7 +342,7 @@ Public Class Form1
 
         If item.Checked = True Then
             Dim breg As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64)
-            Dim reg As Microsoft.Win32.RegistryKey = breg.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            Dim reg As Microsoft.Win32.RegistryKey = breg.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
             reg.SetValue(Application.ProductName, Application.ExecutablePath)
             reg.Close()
         Else
