@@ -63,10 +63,10 @@ Public Class Form1
         ' Yes writes 1 and No deletes the value; both then exit.
         If result = DialogResult.Yes Then
             'レジストリによる透過の有効。
-            Dim preg As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64)
+            Dim breg As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64)
 
             'レジストリサブキーの作成を行います。
-            Dim key As RegistryKey = preg.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Themes\Personalize")
+            Dim key As RegistryKey = breg.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Themes\Personalize")
 
             'レジストリサブキーに値を書き込みます
             key.SetValue("EnableTransparency", 1)
